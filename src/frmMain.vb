@@ -121,7 +121,8 @@ errorhandler:
                 SendSerialHex(out_cmd, "A")
                 SendSerialHex(out_cmd2, "B")
                 sBuffer = ""
-                hBuffer = Mid(hBuffer, InStr(hBuffer, in_cmd), Len(hBuffer) - Len(in_cmd))
+                ' Keeps only what came after the match, so each match is relayed once.
+                hBuffer = Mid(hBuffer, InStr(hBuffer, in_cmd) + Len(in_cmd))
                 ' Only the first matching row is relayed per pass. Later rows are checked on the
                 ' next pass, about 100 ms later.
                 Exit Sub
@@ -233,6 +234,23 @@ ErrorHandler:
 
         Dim i As Integer = 0
 
+        ' The serial settings are loaded first, since ConvertOldData saves them with its rows.
+        SerSettings.PortIn = GetSetting("bss", "settings", "serin_port", "")
+        SerSettings.BaudIn = GetSetting("bss", "settings", "serin_baud", "")
+        SerSettings.BitsIn = GetSetting("bss", "settings", "serin_bits", "")
+        SerSettings.ParityIn = GetSetting("bss", "settings", "serin_parity", "")
+        SerSettings.StopIn = GetSetting("bss", "settings", "serin_stop", "")
+        SerSettings.PortOut = GetSetting("bss", "settings", "serout_port", "")
+        SerSettings.BaudOut = GetSetting("bss", "settings", "serout_baud", "")
+        SerSettings.BitsOut = GetSetting("bss", "settings", "serout_bits", "")
+        SerSettings.ParityOut = GetSetting("bss", "settings", "serout_parity", "")
+        SerSettings.StopOut = GetSetting("bss", "settings", "serout_stop", "")
+        SerSettings.PortOut2 = GetSetting("bss", "settings", "serout_port2", "")
+        SerSettings.BaudOut2 = GetSetting("bss", "settings", "serout_baud2", "")
+        SerSettings.BitsOut2 = GetSetting("bss", "settings", "serout_bits2", "")
+        SerSettings.ParityOut2 = GetSetting("bss", "settings", "serout_parity2", "")
+        SerSettings.StopOut2 = GetSetting("bss", "settings", "serout_stop2", "")
+
         ' This one-time migration is guarded by a marker that is written only after ConvertOldData
         ' returns.
         If GetSetting("bss", "upgrades", "oldtextboxs", "") = "" Then
@@ -252,21 +270,6 @@ ErrorHandler:
         Loop
         bNeedsSaving = False
 
-        SerSettings.PortIn = GetSetting("bss", "settings", "serin_port", "")
-        SerSettings.BaudIn = GetSetting("bss", "settings", "serin_baud", "")
-        SerSettings.BitsIn = GetSetting("bss", "settings", "serin_bits", "")
-        SerSettings.ParityIn = GetSetting("bss", "settings", "serin_parity", "")
-        SerSettings.StopIn = GetSetting("bss", "settings", "serin_stop", "")
-        SerSettings.PortOut = GetSetting("bss", "settings", "serout_port", "")
-        SerSettings.BaudOut = GetSetting("bss", "settings", "serout_baud", "")
-        SerSettings.BitsOut = GetSetting("bss", "settings", "serout_bits", "")
-        SerSettings.ParityOut = GetSetting("bss", "settings", "serout_parity", "")
-        SerSettings.StopOut = GetSetting("bss", "settings", "serout_stop", "")
-        SerSettings.PortOut2 = GetSetting("bss", "settings", "serout_port2", "")
-        SerSettings.BaudOut2 = GetSetting("bss", "settings", "serout_baud2", "")
-        SerSettings.BitsOut2 = GetSetting("bss", "settings", "serout_bits2", "")
-        SerSettings.ParityOut2 = GetSetting("bss", "settings", "serout_parity2", "")
-        SerSettings.StopOut2 = GetSetting("bss", "settings", "serout_stop2", "")
         ' A missing value gives "", which cannot convert to Boolean, so the line is skipped and
         ' the box stays as it was. When the value does change, setting Checked raises
         ' CheckedChanged, which writes autostart back and calls autoStart.

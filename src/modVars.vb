@@ -62,10 +62,11 @@ Module modVars
         ' access is denied.
         objRegkey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
         If bAutoStart Then
-            objRegkey.SetValue("baseSerialRelay", Application.ExecutablePath & "baseSerialRelay.exe")
+            objRegkey.SetValue("baseSerialRelay", Application.ExecutablePath)
         Else
-            ' Turning autostart off keeps the Run value and only changes its data.
-            objRegkey.SetValue("baseSerialRelay", Application.ExecutablePath & "")
+            ' Turning autostart off keeps the Run value and only changes its data, to the program's
+            ' folder, which starts nothing.
+            objRegkey.SetValue("baseSerialRelay", Application.StartupPath)
         End If
         objRegkey.Close()
 
