@@ -16,9 +16,8 @@ Public Class CloseTests
         Dim start As New ProcessStartInfo("mono", """" & IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "baseSerialRelay.Tests.exe") & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
         start.EnvironmentVariables("HOME") = home
         Using program As Process = Process.Start(start)
-            Dim output As String = program.StandardOutput.ReadToEnd()
             Assert.True(program.WaitForExit(30000))
-            Assert.Equal("Do you wish to save changed table data?", output.Trim())
+            Assert.Equal("Do you wish to save changed table data?", program.StandardOutput.ReadToEnd().Trim())
             Assert.Equal(0, program.ExitCode)
         End Using
         Dim saved As String = IO.File.ReadAllText(IO.Path.Combine(home, ".mono/registry/CurrentUser/software/vb and vba program settings/bss/settings/values.xml"))
