@@ -206,22 +206,32 @@ ErrorHandler:
         Dim c As Integer = 0
         ' Saved rows are renumbered with c, skipping rows with no input command. The index stays
         ' gapless because LoadSettings stops at the first index where both In and Out are empty.
+        ' A cleared cell is saved empty, and index c is emptied after the last row, so rows
+        ' deleted since the last save do not load again.
         For b = 0 To DG1.RowCount - 1
             Application.DoEvents()
             If DG1.Item(0, b).Value <> "" Then
                 SaveSetting("bss", "settings", "ser_In_cmd" & c, DG1.Item(0, b).Value)
                 If DG1.Item(1, b).Value <> "" Then
                     SaveSetting("bss", "settings", "ser_Out_cmd" & c, DG1.Item(1, b).Value)
+                Else
+                    SaveSetting("bss", "settings", "ser_Out_cmd" & c, "")
                 End If
                 If DG1.Item(2, b).Value <> "" Then
                     SaveSetting("bss", "settings", "ser_Out2_cmd" & c, DG1.Item(2, b).Value)
+                Else
+                    SaveSetting("bss", "settings", "ser_Out2_cmd" & c, "")
                 End If
                 If DG1.Item(3, b).Value <> "" Then
                     SaveSetting("bss", "settings", "ser_Out3_cmd" & c, DG1.Item(3, b).Value)
+                Else
+                    SaveSetting("bss", "settings", "ser_Out3_cmd" & c, "")
                 End If
                 c = c + 1
             End If
         Next
+        SaveSetting("bss", "settings", "ser_In_cmd" & c, "")
+        SaveSetting("bss", "settings", "ser_Out_cmd" & c, "")
         bNeedsSaving = False
 
     End Sub

@@ -51,7 +51,7 @@ Module modVars
             Exit Sub
         End If
 
-        FileOpen(1, Application.ExecutablePath & "srErrorLog.txt", OpenMode.Append)
+        FileOpen(1, IO.Path.Combine(Application.StartupPath, "srErrorLog.txt"), OpenMode.Append)
         Print(1, TimeOfDay & " " & Desc & " EN: " & iErrNo & vbCrLf)
         FileClose(1)
     End Sub

@@ -2,6 +2,7 @@ Public Class RelayTests
     Private Function StartWithRow(listenFor As String) As frmMain
         Reset()
         StorePorts("1", "2", "3")
+        SaveSetting("bss", "upgrades", "oldtextboxs", "DONE")
         SaveSetting("bss", "settings", "ser_In_cmd0", listenFor)
         SaveSetting("bss", "settings", "ser_Out_cmd0", "01 02")
         SaveSetting("bss", "settings", "ser_Out2_cmd0", "0a 80")
@@ -66,7 +67,7 @@ Public Class RelayTests
     Public Sub APortThatCannotOpenShowsItsMessageAndLogsTheError()
         Using ports As New PortPairs(3)
             Dim main As frmMain = StartWithRow("41 42")
-            Dim log As String = Application.ExecutablePath & "srErrorLog.txt"
+            Dim log As String = IO.Path.Combine(Application.StartupPath, "srErrorLog.txt")
             Dim logged As Integer = If(IO.File.Exists(log), IO.File.ReadAllLines(log).Length, 0)
             SerSettings.PortIn = "9"
             SerSettings.ParityOut2 = "X"

@@ -42,6 +42,11 @@ Public Class StartTests
         Assert.Equal("first", GetSetting("bss", "settings", "ser_Out3_cmd0"))
         Assert.Equal("43", GetSetting("bss", "settings", "ser_In_cmd1"))
         Assert.Equal("04", GetSetting("bss", "settings", "ser_Out2_cmd1"))
-        Assert.Equal({"41 42|01 02|0a ff|first", "43||04|"}, TableRows(StartMain()))
+        main = StartMain()
+        Assert.Equal({"41 42|01 02|0a ff|first", "43||04|"}, TableRows(main))
+        main.DG1.Item(2, 0).Value = ""
+        main.DG1.Rows.RemoveAt(1)
+        main.cmdSave.PerformClick()
+        Assert.Equal({"41 42|01 02||first"}, TableRows(StartMain()))
     End Sub
 End Class
