@@ -37,11 +37,11 @@ ErrorHandler:
         End If
     End Sub
 
-    Private Sub cmdStart_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdStart.Click
+    Private Sub cmdStart_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdStart.Click
         BeginOperation()
     End Sub
 
-    Private Sub cmdStop_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdStop.Click
+    Private Sub cmdStop_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdStop.Click
         On Error Resume Next
         cmdStart.Enabled = True
         cmdStop.Enabled = False
@@ -359,8 +359,8 @@ ErrorHandler:
     Private Sub DG1_RowHeaderMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DG1.RowHeaderMouseDoubleClick
         ' Double-clicking a row header sends that row's A and B commands without waiting for a
         ' match.
-        SendSerialHex(DG1.Item(1, Int(e.RowIndex)).Value, "A")
-        SendSerialHex(DG1.Item(2, Int(e.RowIndex)).Value, "B")
+        SendSerialHex(DG1.Item(1, e.RowIndex).Value, "A")
+        SendSerialHex(DG1.Item(2, e.RowIndex).Value, "B")
     End Sub
 
     Private Sub chkAuto_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAuto.CheckedChanged
