@@ -10,7 +10,6 @@ Module modSerial
         If SerSettings.NoSerial Then
             Return True
         End If
-        Dim DiagnosticsX As Boolean = False
         ' The port is closed before CommPort and Settings are changed, because MSComm rejects
         ' those changes while the port is open.
         If frmMain.MSCommIn.PortOpen Then
@@ -42,7 +41,7 @@ errHandler:
             LogError("Diagnostics override, com port is not really open", 1)
             Return True
         Else
-            Return DiagnosticsX
+            Return False
         End If
 
 
@@ -57,7 +56,6 @@ errHandler:
         If SerSettings.NoSerial Or SerSettings.NoSerialOut Then
             Return True
         End If
-        Dim DiagnosticsX As Boolean = False
         If frmMain.MSCommOut.PortOpen Then
             frmMain.MSCommOut.PortOpen = False
         End If
@@ -74,7 +72,7 @@ errHandler:
         frmMain.cmdStop.Enabled = False
         MsgBox("There may be a problem with the outgoing port settings, check and try again")
         LogError("Error in OpenSerialOut with parameters : " & SerSettings.BaudOut & "," & SerSettings.ParityOut & "," & SerSettings.BitsOut & "," & SerSettings.StopOut, Err.Number)
-        Return (DiagnosticsX)
+        Return False
 
 
     End Function
@@ -88,7 +86,6 @@ errHandler:
         If SerSettings.NoSerial Or SerSettings.NoSerialOut Then
             Return True
         End If
-        Dim DiagnosticsX As Boolean = False
         If frmMain.MSCommOut2.PortOpen Then
             frmMain.MSCommOut2.PortOpen = False
         End If
@@ -106,7 +103,7 @@ errHandler:
         MsgBox("There may be a problem with the outgoing port 2 settings, check and try again")
         LogError("Error in OpenSerialOut with parameters : " & SerSettings.BaudOut2 & "," & SerSettings.ParityOut2 & "," & SerSettings.BitsOut2 & "," & SerSettings.StopOut2, Err.Number)
 
-        Return (DiagnosticsX)
+        Return False
 
 
     End Function
@@ -120,10 +117,8 @@ errHandler:
 
         If Len(sData) > 0 Then
             frmMain.MSCommOut.Output = sData & vbCrLf
-            Dim waittime As Long
-            waittime = 0
             ' A wait of 0 only gives up the rest of the current time slice.
-            Wait(waittime)
+            Wait(0)
         End If
         Return
         'write the error to the error log
@@ -140,12 +135,9 @@ errHandler:
         Dim aSplit(0) As Object
         Dim i As Integer
         Dim dSend As String = ""
-        Dim tData As String = ""
         Dim oData As String = ""
-        Dim send As String = ""
 
         If Len(sData) = 0 Or sData = " " Then Return
-        send = sData
         oData = sData
         ' Each pair is taken as the two characters before a space, so appending " 0D" makes sure
         ' the last pair the caller gave is followed by a space. For example "41 42" gives the
@@ -174,14 +166,12 @@ errHandler:
             Else
                 'NOTE: not often used but extra func for output(serout) sending to another device on a different port for additional commands
                 frmMain.MSCommOut.Output = dSend
-                Dim waittime As Long
-                waittime = 0
-                Wait(waittime)
+                Wait(0)
             End If
 
         End If
         ' The sent text is logged on screen even when NoSerial stops the port write.
-        tLog(vbCrLf & "Sent: " & send & vbCrLf)
+        tLog(vbCrLf & "Sent: " & oData & vbCrLf)
         Return
         'write the error to the error log
 errHandler:
@@ -196,7 +186,6 @@ errHandler:
 
         On Error GoTo errHandler
         Dim a, i As Integer
-        Dim DiagnosticsX As Boolean = False
         Dim fData As Object
         With frmMain.MSCommIn
             ' Text held in tBuffer is used, and then cleared, before anything is read from the
@@ -215,15 +204,15 @@ errHandler:
                     ' Printable bytes are added as the character followed by its hex, so "A" gives
                     ' "A41".
                     If a < 32 Or a > 126 Then
-                        sBuffer = sBuffer & "" & Hex(a) & ""
-                        hBuffer = hBuffer & "" & Hex(a) & ""
-                        frmMain.Text1.Text = frmMain.Text1.Text & "" & Hex(a) & ""
+                        sBuffer = sBuffer & Hex(a)
+                        hBuffer = hBuffer & Hex(a)
+                        frmMain.Text1.Text = frmMain.Text1.Text & Hex(a)
                     Else
                         sBuffer = sBuffer & Chr(a)
                         frmMain.Text1.Text = frmMain.Text1.Text & Chr(a)
-                        sBuffer = sBuffer & "" & Hex(a) & ""
-                        hBuffer = hBuffer & "" & Hex(a) & ""
-                        frmMain.Text1.Text = frmMain.Text1.Text & "" & Hex(a) & ""
+                        sBuffer = sBuffer & Hex(a)
+                        hBuffer = hBuffer & Hex(a)
+                        frmMain.Text1.Text = frmMain.Text1.Text & Hex(a)
 
                     End If
 
@@ -239,7 +228,7 @@ errHandler:
 
         LogError("An error occurred whilst reading serial data, data is : " & fData, Err.Number)
 
-        Return (DiagnosticsX)
+        Return False
 
 
     End Function
@@ -248,7 +237,6 @@ errHandler:
         ' return True.
         On Error Resume Next
         Dim fData As Object = ""
-        Dim DiagnosticsX As Boolean = False
         Dim i As Integer
         Dim data As Byte() = Nothing
 
@@ -267,8 +255,6 @@ errHandler:
                 tBuffer = ""
             End If
         End If
-
-        DiagnosticsX = True
 
         Dim myData As New System.Text.StringBuilder
 
@@ -293,13 +279,13 @@ errHandler:
             End If
 
         End If
-        Return DiagnosticsX
+        Return True
 
         'write the error to the error log
 errHandler:
         LogError("An error occurred whilst reading serial data, data is : " & fData, Err.Number)
 
-        Return (DiagnosticsX)
+        Return False
 
 
     End Function
